@@ -10,6 +10,12 @@ namespace ZenvaVex.CustomControl
 	[System.Drawing.ToolboxBitmap("cctTextBox.bmp")]
 	public class cctTextBox : System.Windows.Forms.TextBox
 	{
+		// デザイナーで指定するスタイル（値は gbas_Const.genm_StyleMode と同じ）
+		public enum STYLE_ENUM : int
+		{
+			gc_STYLE_NUMBER = (int)gbas_Const.genm_StyleMode.intNoControl
+		}
+
 		private bool m_blnError;
 		private int m_intTextAlign;
 		private bool m_blnMove;

@@ -22,6 +22,8 @@ namespace ZenvaVex.Console
             // failure message.
             string strPara = Interaction.Command();
             string[] strArray = strPara.Split(',');
+			try
+			{
             string strServer = strArray[0];
             string strUID = strArray[1];
             string strPWD = strArray[2];
@@ -33,8 +35,6 @@ namespace ZenvaVex.Console
 			bool blnGetFlg = false;
 			string strDayLog = "";
 			// 接続
-			try
-			{
 				cls = new clsFtp();
 				if (cls.gfnc_blnConnectServer(strUID, strPWD, strServer, strServerPath))
 				{
@@ -46,7 +46,7 @@ namespace ZenvaVex.Console
 					if (blnGetFlg == true)
 					{
 						clsLogDay = new clsPutLog();
-						strDLine = (clsLogDay.gfnc_strLog(strFileName, "shift-jis")).Split('\n');
+						strDLine = (clsLogDay.gfnc_strLog((Strings.Right(strLocalPath, 1) == @"\" ? strLocalPath : strLocalPath + @"\") + strFileName, "shift-jis")).Split('\n');
 						// Without a seventh field every non-empty line is printed.
 						if (strArray.Length == 7)
 						{
