@@ -48,9 +48,10 @@ Friend Module TestHelpers
     End Sub
 
     ''' <summary>Calls a form's private event handler as the control would.</summary>
-    Friend Sub Raise(ByVal objTarget As Object, ByVal strHandler As String, Optional ByVal objSender As Object = Nothing)
+    Friend Sub Raise(ByVal objTarget As Object, ByVal strHandler As String, Optional ByVal objSender As Object = Nothing,
+                     Optional ByVal objArgs As EventArgs = Nothing)
         objTarget.GetType().GetMethod(strHandler, BindingFlags.Instance Or BindingFlags.NonPublic) _
-            .Invoke(objTarget, New Object() {If(objSender, objTarget), EventArgs.Empty})
+            .Invoke(objTarget, New Object() {If(objSender, objTarget), If(objArgs, EventArgs.Empty)})
     End Sub
 
     ''' <summary>
@@ -64,14 +65,17 @@ Friend Module TestHelpers
             Sub()
                 Dim qAnswers As New Queue(Of Tuple(Of String, DialogResult))(objAnswers)
                 Dim tmr As New System.Windows.Forms.Timer With {.Interval = 100}
+                Dim objPending As Form = Nothing
                 AddHandler tmr.Tick,
                     Sub()
-                        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                            If f.Modal AndAlso f.Visible AndAlso f.Tag Is Nothing AndAlso qAnswers.Count > 0 Then
-                                f.Tag = "answered"
-                                Answer(f, qAnswers.Dequeue(), lstSeen)
-                            End If
-                        Next
+                        ' A dialog is answered on the tick after it is first seen, once it has settled.
+                        Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                        If f IsNot objPending Then
+                            objPending = f
+                        ElseIf f IsNot Nothing AndAlso qAnswers.Count > 0 Then
+                            objPending = Nothing
+                            Answer(f, qAnswers.Dequeue(), lstSeen)
+                        End If
                     End Sub
                 tmr.Start()
                 Try
@@ -85,8 +89,9 @@ Friend Module TestHelpers
                 Next
             End Sub)
         th.SetApartmentState(ApartmentState.STA)
+        th.IsBackground = True
         th.Start()
-        th.Join()
+        If Not th.Join(60000) Then Throw New TimeoutException("UI still waiting after: " & String.Join(" / ", lstSeen))
         If objError IsNot Nothing Then Throw New Exception(objError.ToString())
         Return lstSeen
     End Function
@@ -95,7 +100,7 @@ Friend Module TestHelpers
         Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
         Dim strText As String = If(fld Is Nothing, "", CStr(fld.GetValue(f)))
         Dim txt As TextBox = AllControls(f).OfType(Of TextBox)().FirstOrDefault()
-        Dim cbo As ComboBox = AllControls(f).OfType(Of ComboBox)().FirstOrDefault()
+        Dim cbo As ComboBox = AllControls(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
         For Each lbl As Label In AllControls(f).OfType(Of Label)()
             strText &= lbl.Text
         Next
@@ -104,7 +109,7 @@ Friend Module TestHelpers
         If cbo IsNot Nothing AndAlso objAnswer.Item1 IsNot Nothing Then
             ' A file dialog: type the file name and press its Open button.
             cbo.Text = objAnswer.Item1
-            AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open").PerformClick()
+            f.AcceptButton.PerformClick()
             Return
         End If
         If txt IsNot Nothing AndAlso objAnswer.Item1 IsNot Nothing Then txt.Text = objAnswer.Item1
