@@ -24,9 +24,7 @@ Public Class edtRegistryD
             End Using
             gfnc_blnSetRegistry = True
         Catch ex As Exception
-            If blnShowError = True Then
-                MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, mcst_strMessageTitle)
-            End If
+            msub_ShowMessage(ex, blnShowError)
         End Try
 
     End Function
@@ -47,11 +45,21 @@ Public Class edtRegistryD
         Try
             gfnc_strRegistry = If(Registry.GetValue("HKEY_CURRENT_USER\Software\" & strSection, strKey, ""), "").ToString
         Catch ex As Exception
-            If blnShowError = True Then
-                MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, mcst_strMessageTitle)
-            End If
+            msub_ShowMessage(ex, blnShowError)
         End Try
 
     End Function
+
+
+    ''' <summary>
+    ''' Show up message for error occuring
+    ''' </summary>
+    Private Sub msub_ShowMessage(ByVal ex As Exception, ByVal blnShowError As Boolean)
+
+        If blnShowError = True Then
+            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, mcst_strMessageTitle)
+        End If
+
+    End Sub
 
 End Class

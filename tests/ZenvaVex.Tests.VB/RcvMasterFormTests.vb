@@ -1,5 +1,4 @@
 Imports System.Windows.Forms
-Imports Microsoft.Win32
 Imports ZenvaVex
 
 Public Class RcvMasterFormTests
@@ -29,15 +28,6 @@ Public Class RcvMasterFormTests
             End Using
         End Using
         Return String.Join(",", lstRows)
-    End Function
-
-    Private Function WithForm(ByVal objAction As Action(Of frmEntRcvMaster), ParamArray objAnswers() As Tuple(Of String, DialogResult)) As List(Of String)
-        Return RunUi(Sub()
-                         Using frm As New frmEntRcvMaster
-                             frm.Show()
-                             objAction(frm)
-                         End Using
-                     End Sub, objAnswers)
     End Function
 
     Private Function Boxes(ByVal frm As frmEntRcvMaster) As String

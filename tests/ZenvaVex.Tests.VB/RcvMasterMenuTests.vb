@@ -12,15 +12,6 @@ Public Class RcvMasterMenuTests
         Registry.CurrentUser.DeleteSubKeyTree("Software\rcvMail", False)
     End Sub
 
-    Private Function WithForm(ByVal objAction As Action(Of frmEntRcvMaster), ParamArray objAnswers() As Tuple(Of String, DialogResult)) As List(Of String)
-        Return RunUi(Sub()
-                         Using frm As New frmEntRcvMaster
-                             frm.Show()
-                             objAction(frm)
-                         End Using
-                     End Sub, objAnswers)
-    End Function
-
     Private Function Stored(ByVal strKey As String) As Object
         Return Registry.GetValue("HKEY_CURRENT_USER\Software\rcvMail", strKey, Nothing)
     End Function

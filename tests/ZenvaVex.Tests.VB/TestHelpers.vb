@@ -96,6 +96,16 @@ Friend Module TestHelpers
         Return lstSeen
     End Function
 
+    ''' <summary>Opens the reply-mail master screen and runs the steps on it.</summary>
+    Friend Function WithForm(ByVal objAction As Action(Of ZenvaVex.frmEntRcvMaster), ParamArray objAnswers() As Tuple(Of String, DialogResult)) As List(Of String)
+        Return RunUi(Sub()
+                         Using frm As New frmEntRcvMaster
+                             frm.Show()
+                             objAction(frm)
+                         End Using
+                     End Sub, objAnswers)
+    End Function
+
     Private Sub Answer(ByVal f As Form, ByVal objAnswer As Tuple(Of String, DialogResult), ByVal lstSeen As List(Of String))
         Dim fld As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
         Dim strText As String = If(fld Is Nothing, "", CStr(fld.GetValue(f)))
