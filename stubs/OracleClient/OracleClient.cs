@@ -76,8 +76,7 @@ namespace System.Data.OracleClient
     public sealed class OracleCommand
     {
         internal readonly SqliteCommand Inner;
-        private OracleConnection m_objConnection;
-        private OracleTransaction m_objTransaction;
+        private readonly OracleConnection m_objConnection;
 
         public OracleCommand(string commandText, OracleConnection connection)
         {
@@ -98,12 +97,7 @@ namespace System.Data.OracleClient
 
         public OracleTransaction Transaction
         {
-            get { return m_objTransaction; }
-            set
-            {
-                m_objTransaction = value;
-                Inner.Transaction = value.Inner;
-            }
+            set { Inner.Transaction = value.Inner; }
         }
 
         public OracleParameterCollection Parameters

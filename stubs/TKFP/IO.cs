@@ -51,10 +51,11 @@ namespace TKFP.IO
 
         public TKFP.Net.TransferTypes TransferType { get; set; }
 
-        // Downloads the file to localFile; throws when the transfer fails.
+        // Downloads the file to localFile in ASCII mode (the only transfer type); throws when the
+        // transfer fails.
         public void WriteTo(string localFile)
         {
-            m_objClient.Inner.Config.DownloadDataType = TransferType == TKFP.Net.TransferTypes.Ascii ? FtpDataType.ASCII : FtpDataType.Binary;
+            m_objClient.Inner.Config.DownloadDataType = FtpDataType.ASCII;
             if (m_objClient.Inner.DownloadFile(localFile, m_strPath) != FtpStatus.Success)
             {
                 throw new System.IO.IOException("FTP download failed: " + m_strPath);

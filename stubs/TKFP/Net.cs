@@ -7,8 +7,7 @@ namespace TKFP.Net
 {
     public enum ConnectionModes
     {
-        Active,
-        Passive
+        Active
     }
 
     public enum ListType
@@ -18,8 +17,7 @@ namespace TKFP.Net
 
     public enum TransferTypes
     {
-        Ascii,
-        Binary
+        Ascii
     }
 
     public class BasicFtpLogon
@@ -49,10 +47,10 @@ namespace TKFP.Net
         public int FileSystemCacheValidityInterval { get; set; }
         public TKFP.IO.UnixListDataLoader ListDataLoader { get; set; }
 
-        // False when the server can't be reached or refuses the logon.
+        // False when the server can't be reached or refuses the logon. Active (PORT) is the only mode.
         public bool Connect()
         {
-            Inner.Config.DataConnectionType = ConnectionMode == ConnectionModes.Active ? FtpDataConnectionType.PORT : FtpDataConnectionType.PASV;
+            Inner.Config.DataConnectionType = FtpDataConnectionType.PORT;
             try
             {
                 Inner.Connect();
