@@ -9,7 +9,13 @@ Module conOracleExample
 
         Dim db As New conOracle(Command, "scott", "tiger")
 
-        For Each strTable As String In db.gfnc_strTableNames()
+        Dim strTables() As String = db.gfnc_strTableNames()
+        If strTables Is Nothing Then
+            Console.WriteLine("データベースを読み込めませんでした。")
+            Return
+        End If
+
+        For Each strTable As String In strTables
             Console.WriteLine("TABLE " & strTable & ": " & String.Join(",", db.gfnc_strFieldNames(strTable)))
         Next
 

@@ -46,6 +46,8 @@ Public Class ConsoleProgramTests
         Assert.Equal("TABLE ADDR: ID,MAIL,NOTE" & vbLf & "TABLE MEMO: CODE,NAME" & vbLf & "UPDATE True" & vbLf &
                      "MEMO 1,updated" & vbLf & "MEMO 2,second" & vbLf,
                      RunExe("conOracleExample.exe", "exdb", strDir, New Dictionary(Of String, String) From {{"ZENVAVEX_ORACLE_DIR", strDir}}))
+        Assert.Equal("データベースを読み込めませんでした。" & vbLf,
+                     RunExe("conOracleExample.exe", "nodb", strDir, New Dictionary(Of String, String) From {{"ZENVAVEX_ORACLE_DIR", strDir}}))
     End Sub
 
 End Class
